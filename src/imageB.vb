@@ -5,7 +5,7 @@ Imports System.ComponentModel
 
 ''' <summary>
 ''' User control that swaps pictures held in ImageList and raises Clicked when its picture box is
-''' clicked.
+''' clicked while enableButton is True.
 ''' </summary>
 Public Class imageB
 
@@ -103,7 +103,9 @@ Public Class imageB
     End Sub
 
     Private Sub ImageButton_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles ImageButton.Click
-        RaiseEvent Clicked()
+        If status = True Then
+            RaiseEvent Clicked()
+        End If
     End Sub
 
 End Class

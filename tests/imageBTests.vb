@@ -68,12 +68,15 @@ Public Class imageBTests
     End Sub
 
     <Fact>
-    Public Sub ClickOnThePictureRaisesClickedEvenWhenDisabled()
+    Public Sub ClickOnThePictureRaisesClickedOnlyWhileEnabled()
         Dim b As imageButton2.imageB = Button()
         Dim count As Integer = 0
         AddHandler b.Clicked, Sub() count += 1
         Raise(b, "Click", EventArgs.Empty)
         b.enableButton = False
+        Raise(b, "Click", EventArgs.Empty)
+        Assert.Equal(1, count)
+        b.enableButton = True
         Raise(b, "Click", EventArgs.Empty)
         Assert.Equal(2, count)
     End Sub
